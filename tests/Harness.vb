@@ -20,6 +20,7 @@ Public MustInherit Class FormTest
     Private ReadOnly apps As New List(Of String)
 
     Public Sub New()
+        ' the tests make the ticks themselves; Timer1 would also tick inside a message box's loop
         F.Timer1.Enabled = False
         IO.File.Delete(Ini)
     End Sub

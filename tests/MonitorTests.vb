@@ -2,9 +2,17 @@
 Public Class MonitorTests
     Inherits FormTest
 
+    ''' <summary>Sets VPN IP Start in the options and saves them, as the user does.</summary>
     Private Sub SaveVpnStart(vpnIp As String)
         F.NumericUpDown1.Value = CDec(vpnIp)
         Run("Button9_Click")
+    End Sub
+
+    ''' <summary>Application 1 controlled and auto with the VPN up: the first tick starts it.</summary>
+    Private Sub StartByTick(name As String)
+        LoadApp1(MakeApp(name), True, True, VpnUp)
+        Run("Timer1_Tick")
+        Assert.True(WaitUntil(Function() Running(name) = 1))
     End Sub
 
     <Fact>
@@ -38,10 +46,7 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub AutoStartsAControlledApplicationWhileTheVpnIsUp()
-        Dim app = MakeApp("AutoApp")
-        LoadApp1(app, True, True, VpnUp)
-        Run("Timer1_Tick")
-        Assert.True(WaitUntil(Function() Running("AutoApp") = 1))
+        StartByTick("AutoApp")
         Run("Timer1_Tick")
         Threading.Thread.Sleep(500)
         Assert.Equal(1, Running("AutoApp"))
@@ -50,10 +55,7 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub ApplicationClosedFromOutsideIsNotStartedAgainUntilSeenRunning()
-        Dim app = MakeApp("Outside")
-        LoadApp1(app, True, True, VpnUp)
-        Run("Timer1_Tick")
-        Assert.True(WaitUntil(Function() Running("Outside") = 1))
+        StartByTick("Outside")
         Run("Timer1_Tick")
         Process.GetProcessesByName("Outside")(0).Kill()
         Assert.True(WaitUntil(Function() Running("Outside") = 0))
@@ -70,10 +72,7 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub SoftShutdownWhileTheVpnIsDownAndRestartWhenItIsBack()
-        Dim app = MakeApp("Soft")
-        LoadApp1(app, True, True, VpnUp)
-        Run("Timer1_Tick")
-        Assert.True(WaitUntil(Function() Running("Soft") = 1))
+        StartByTick("Soft")
         SaveVpnStart(VpnDown)
         Run("Timer1_Tick")
         Assert.Equal(1, Count("SoftShutd. Appl.1... 500 ms"))

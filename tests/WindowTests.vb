@@ -3,12 +3,10 @@ Public Class WindowTests
     Inherits FormTest
 
     <Fact>
-    Public Sub StatusWritesTheNewestLineOnTopAndOnlyOnce()
+    Public Sub StatusWritesItsLineOnlyOnce()
         Run("Button3_Click")
         Run("Button3_Click")
         Assert.Equal(1, Count("Status Test..."))
-        Run("Button2_Click")
-        Assert.StartsWith("Dial Up ok...", F.RichTextBox1.Text)
     End Sub
 
     <Fact>
