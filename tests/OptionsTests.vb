@@ -73,32 +73,27 @@ Public Class OptionsTests
             Dim chosen = "/tmp/vpnetmon-tests/" & row.Browse & ".exe"
             IO.Directory.CreateDirectory("/tmp/vpnetmon-tests")
             IO.File.WriteAllText(chosen, "")
-            Dim titles = Answering(Sub() Run(row.Browse), AddressOf New FileChooser(chosen).Choose)
+            Dim titles = Answering(Sub() Run(row.Browse), Sub(dialog) ChooseFile(dialog, chosen))
             Assert.Equal("Application Path", titles)
             Assert.Equal(chosen, row.Box.Text)
         Next
     End Sub
 
     ''' <summary>Types a file name into the open file dialog and presses its Open button.</summary>
-    Private Class FileChooser
-        Private ReadOnly file As String
-        Sub New(file As String)
-            Me.file = file
-        End Sub
-        Sub Choose(dialog As Form)
-            Dim all = Descendants(dialog)
-            all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-            all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
-        End Sub
-        Shared Function Descendants(c As Control) As List(Of Control)
-            Dim list As New List(Of Control)
-            For Each child As Control In c.Controls
-                list.Add(child)
-                list.AddRange(Descendants(child))
-            Next
-            Return list
-        End Function
-    End Class
+    Private Shared Sub ChooseFile(dialog As Form, file As String)
+        Dim all = Descendants(dialog)
+        all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+        all.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+    End Sub
+
+    Private Shared Function Descendants(c As Control) As List(Of Control)
+        Dim list As New List(Of Control)
+        For Each child As Control In c.Controls
+            list.Add(child)
+            list.AddRange(Descendants(child))
+        Next
+        Return list
+    End Function
 
     <Fact>
     Public Sub ControlNeedsAnExistingFileAndAutoNeedsControl()
