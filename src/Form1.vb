@@ -87,7 +87,7 @@ Public Class Form1
     Private Declare Function InternetGetConnectedState Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
     Private Declare Function InternetDial Lib "Wininet.dll" (ByVal hwndParent As IntPtr, ByVal lpszConnectoid As String, ByVal dwFlags As Integer, ByRef lpdwConnection As Integer, ByVal dwReserved As Integer) As Integer
     Private Declare Function InternetHangUp Lib "Wininet.dll" (ByVal lpdwConnection As Integer, ByVal dwReserved As Integer) As Integer
-    Private Declare Function GetTickCount Lib "kernel32.dll" () As Long
+    Private Declare Function GetTickCount Lib "kernel32.dll" () As UInteger
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         'Diese Function startet die Einwahl
@@ -469,7 +469,8 @@ Public Class Form1
 
 
         If auto_dial Then
-            If GetTickCount() > 4000000000000 Then
+            ' Up for more than the two minutes that Timer2 waits: the network has had its time.
+            If GetTickCount() > 120000 Then
                 Write_Status("Auto Dial starts instantly...")
                 autodial_vpn()
                 Timer2.Dispose()
@@ -958,7 +959,10 @@ Public Class Form1
     Public Shared Function GetIconAsImageFromFile(ByVal FilePath As String, ByVal IconWidth As Integer, ByVal IconHeight As Integer) As Object
 
         Dim icon As Icon = System.Drawing.Icon.ExtractAssociatedIcon(FilePath)
-        Dim returnBmp As New Bitmap(DirectCast(icon.ToBitmap(), Image), IconWidth, IconHeight)
+        Dim iconBmp As Bitmap = icon.ToBitmap()
+        Dim returnBmp As New Bitmap(DirectCast(iconBmp, Image), IconWidth, IconHeight)
+        iconBmp.Dispose()
+        icon.Dispose()
         Return returnBmp
     End Function
 End Class
