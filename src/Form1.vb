@@ -769,20 +769,17 @@ Public Class Form1
     End Sub
     Private Sub appl1_starten()
         ' The returned Process is not kept; later checks find the application by name.
-        Dim swatch2 As Process
-        swatch2 = Process.Start(path1)
+        Process.Start(path1)
         Write_Status("Application 1 startet... ")
     End Sub
 
     Private Sub appl2_starten()
-        Dim swatch2 As Process
-        swatch2 = Process.Start(path2)
+        Process.Start(path2)
         Write_Status("Application 2 startet... ")
     End Sub
 
     Private Sub appl3_starten()
-        Dim swatch2 As Process
-        swatch2 = Process.Start(path3)
+        Process.Start(path3)
         Write_Status("Application 3 startet... ")
     End Sub
 
