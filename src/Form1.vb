@@ -957,7 +957,7 @@ Public Class Form1
 
         Dim icon As Icon = System.Drawing.Icon.ExtractAssociatedIcon(FilePath)
         Dim iconBmp As Bitmap = icon.ToBitmap()
-        Dim returnBmp As New Bitmap(DirectCast(iconBmp, Image), IconWidth, IconHeight)
+        Dim returnBmp As New Bitmap(iconBmp, IconWidth, IconHeight)
         iconBmp.Dispose()
         icon.Dispose()
         Return returnBmp
