@@ -470,7 +470,7 @@ Public Class Form1
 
         If auto_dial Then
             ' Up for more than the two minutes that Timer2 waits: the network has had its time.
-            If GetTickCount() > 120000 Then
+            If GetTickCount() > Timer2.Interval Then
                 Write_Status("Auto Dial starts instantly...")
                 autodial_vpn()
                 Timer2.Dispose()
