@@ -669,7 +669,7 @@ Public Class Form1
         Dim i As Integer
         suchIndex = -1
         For i = 0 To opList.Length - 1
-            If UCase(opList(i).ProcessName) = UCase(appl) Then
+            If process_is_named(opList(i), appl) Then
                 suchIndex = i
             End If
         Next i
@@ -708,7 +708,7 @@ Public Class Form1
         Dim i As Integer
         suchIndex = -1
         For i = 0 To opList.Length - 1
-            If UCase(opList(i).ProcessName) = UCase(appl) Then
+            If process_is_named(opList(i), appl) Then
                 suchIndex = i
             End If
         Next i
@@ -743,7 +743,7 @@ Public Class Form1
         Dim i As Integer
         suchIndex = -1
         For i = 0 To opList.Length - 1
-            If UCase(opList(i).ProcessName) = UCase(appl) Then
+            If process_is_named(opList(i), appl) Then
                 suchIndex = i
             End If
         Next i
@@ -784,6 +784,19 @@ Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Whether p is named name, ignoring case. Mono reads a name from Process.GetProcesses only when
+    ''' asked, and a process that has ended since the list was taken (such as one just killed) then
+    ''' throws; it is not the one looked for.
+    ''' </summary>
+    Private Function process_is_named(ByVal p As Process, ByVal name As String) As Boolean
+        Try
+            Return UCase(p.ProcessName) = UCase(name)
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
     ''' Running means any process whose name matches appl_name1, ignoring case. Seeing it clears
     ''' do_not_restart_appl1, so auto restart resumes once the user starts it again.
     ''' </summary>
@@ -792,7 +805,7 @@ Public Class Form1
         Dim i As Integer
         anwendung1_laeuft = False
         For i = 0 To opList.Length - 1
-            If UCase(opList(i).ProcessName) = UCase(appl_name1) Then
+            If process_is_named(opList(i), appl_name1) Then
                 anwendung1_laeuft = True
                 do_not_restart_appl1 = False
             End If
@@ -804,7 +817,7 @@ Public Class Form1
         Dim i As Integer
         anwendung2_laeuft = False
         For i = 0 To opList.Length - 1
-            If UCase(opList(i).ProcessName) = UCase(appl_name2) Then
+            If process_is_named(opList(i), appl_name2) Then
                 anwendung2_laeuft = True
                 do_not_restart_appl2 = False
             End If
@@ -816,7 +829,7 @@ Public Class Form1
         Dim i As Integer
         anwendung3_laeuft = False
         For i = 0 To opList.Length - 1
-            If UCase(opList(i).ProcessName) = UCase(appl_name3) Then
+            If process_is_named(opList(i), appl_name3) Then
                 anwendung3_laeuft = True
                 do_not_restart_appl3 = False
             End If
